@@ -63,7 +63,6 @@ Public Class Form3
         freezeBuffer = False
         invokedRunning = False
 
-        plotcomSelect.Items.Clear()
         InitializeChart()
 
         'Start updating timer (55ms)
@@ -73,6 +72,13 @@ Public Class Form3
         AddHandler updateTimer.Tick, AddressOf UpdateChart
         updateTimer.Start()
 
+        ListPorts()
+    End Sub
+    Private Sub refreshBtn_Click(sender As Object, e As EventArgs) Handles refreshBtn.Click
+        ListPorts()
+    End Sub
+    Private Sub ListPorts()
+        plotcomSelect.Items.Clear()
         Try
             Dim portName As String
             For Each portName In System.IO.Ports.SerialPort.GetPortNames()
