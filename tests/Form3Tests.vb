@@ -13,78 +13,78 @@ Public Class Form3Tests
     Sub StartShowsTheDefaults()
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         Assert.Equal("Serial Plotter", form.Text)
-                         Assert.Equal("115200", form.baudselectBox.Text)
-                         Assert.Equal("1000", form.xPointsBox.Text)
-                         Assert.Equal("2", form.linewidthBox.Text)
-                         Assert.True(form.xgridCheck.Checked AndAlso form.ygridCheck.Checked)
-                         Assert.Equal("Connect", form.plotconBtn.Text)
-                         Assert.Equal({"RUN", "SAVE"}, {form.btnRunStop.Text, form.btnchartSave.Text})
-                         Assert.False(form.btnRunStop.Enabled OrElse form.btnchartSave.Enabled)
-                         Assert.Contains(TestPort, Ports(form))
-                         Assert.Equal(0, form.plotcomSelect.SelectedIndex)
-                     End Sub)
+                Assert.Equal("Serial Plotter", form.Text)
+                Assert.Equal("115200", form.baudselectBox.Text)
+                Assert.Equal("1000", form.xPointsBox.Text)
+                Assert.Equal("2", form.linewidthBox.Text)
+                Assert.True(form.xgridCheck.Checked AndAlso form.ygridCheck.Checked)
+                Assert.Equal("Connect", form.plotconBtn.Text)
+                Assert.Equal({"RUN", "SAVE"}, {form.btnRunStop.Text, form.btnchartSave.Text})
+                Assert.False(form.btnRunStop.Enabled OrElse form.btnchartSave.Enabled)
+                Assert.Contains(TestPort, Ports(form))
+                Assert.Equal(0, form.plotcomSelect.SelectedIndex)
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Sub RefreshListsADeviceStartedLater()
         WithForm(Sub(form)
-                     Using device As New Device(TestPort)
-                         Assert.DoesNotContain(TestPort, Ports(form))
-                         form.refreshBtn.PerformClick()
-                         Assert.Contains(TestPort, Ports(form))
-                         Assert.Equal(0, form.plotcomSelect.SelectedIndex)
-                     End Using
-                 End Sub)
+            Using device As New Device(TestPort)
+                Assert.DoesNotContain(TestPort, Ports(form))
+                form.refreshBtn.PerformClick()
+                Assert.Contains(TestPort, Ports(form))
+                Assert.Equal(0, form.plotcomSelect.SelectedIndex)
+            End Using
+        End Sub)
     End Sub
 
     <Fact>
     Sub ConnectOpensTheSelectedPortAtTheSelectedBaud()
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         form.baudselectBox.SelectedItem = "57600"
-                         Connect(form)
-                         Assert.True(form.SerialPort1.IsOpen)
-                         Assert.Equal(TestPort, form.SerialPort1.PortName)
-                         Assert.Equal(57600, form.SerialPort1.BaudRate)
-                         Assert.Equal("Disconnect", form.plotconBtn.Text)
-                         Assert.Equal("STOP", form.btnRunStop.Text)
-                         Assert.True(form.btnRunStop.Enabled)
-                     End Sub)
+                form.baudselectBox.SelectedItem = "57600"
+                Connect(form)
+                Assert.True(form.SerialPort1.IsOpen)
+                Assert.Equal(TestPort, form.SerialPort1.PortName)
+                Assert.Equal(57600, form.SerialPort1.BaudRate)
+                Assert.Equal("Disconnect", form.plotconBtn.Text)
+                Assert.Equal("STOP", form.btnRunStop.Text)
+                Assert.True(form.btnRunStop.Enabled)
+            End Sub)
         End Using
     End Sub
 
     <Fact>
     Sub ConnectReportsNoSelectionAndAPortThatCantOpen()
         WithForm(Sub(form)
-                     form.plotcomSelect.SelectedIndex = -1
-                     Using answers As New Answerer("OK")
-                         form.plotconBtn.PerformClick()
-                         Assert.Equal({"No COM port selected"}, answers.Messages)
-                     End Using
-                     Using device As New Device(TestPort)
-                         form.refreshBtn.PerformClick()
-                     End Using
-                     form.plotcomSelect.SelectedItem = TestPort
-                     Using answers As New Answerer("OK")
-                         form.plotconBtn.PerformClick()
-                         Assert.Equal({"Port Open Attempt Failed"}, answers.Messages)
-                     End Using
-                     Assert.Equal("Connect", form.plotconBtn.Text)
-                     Assert.False(form.btnRunStop.Enabled)
-                 End Sub)
+            form.plotcomSelect.SelectedIndex = -1
+            Using answers As New Answerer("OK")
+                form.plotconBtn.PerformClick()
+                Assert.Equal({"No COM port selected"}, answers.Messages)
+            End Using
+            Using device As New Device(TestPort)
+                form.refreshBtn.PerformClick()
+            End Using
+            form.plotcomSelect.SelectedItem = TestPort
+            Using answers As New Answerer("OK")
+                form.plotconBtn.PerformClick()
+                Assert.Equal({"Port Open Attempt Failed"}, answers.Messages)
+            End Using
+            Assert.Equal("Connect", form.plotconBtn.Text)
+            Assert.False(form.btnRunStop.Enabled)
+        End Sub)
     End Sub
 
     <Fact>
     Sub LivePlotShowsEachByteNewestLast()
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         Connect(form)
-                         device.Send(10, 200, 30)
-                         Pump(Function() Plotted(form).Length >= 3)
-                         Assert.Equal({10.0, 200.0, 30.0}, Plotted(form))
-                     End Sub)
+                Connect(form)
+                device.Send(10, 200, 30)
+                Pump(Function() Plotted(form).Length >= 3)
+                Assert.Equal({10.0, 200.0, 30.0}, Plotted(form))
+            End Sub)
         End Using
     End Sub
 
@@ -92,38 +92,38 @@ Public Class Form3Tests
     Sub PlotSettingsReachTheChartAndLockSplineAndDataPoints()
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         Connect(form)
-                         device.Send(Enumerable.Range(1, 30).Select(Function(i) CByte(i)).ToArray())
-                         Pump(Function() Plotted(form).Length = 30)
-                         form.xPointsBox.SelectedItem = "20"
-                         form.linewidthBox.SelectedItem = "5"
-                         form.splineCheck.Checked = True
-                         form.datapointCheck.Checked = True
-                         form.xgridCheck.Checked = False
-                         Pump()
-                         Dim series As Series = form.Chart1.Series("DataSeries")
-                         Dim area As ChartArea = form.Chart1.ChartAreas(0)
-                         Assert.Equal(Enumerable.Range(11, 20).Select(Function(i) CDbl(i)), Plotted(form))
-                         Assert.Equal(20.0, area.AxisX.Maximum)
-                         Assert.Equal(5, series.BorderWidth)
-                         Assert.Equal(SeriesChartType.Spline, series.ChartType)
-                         Assert.Equal(MarkerStyle.Diamond, series.MarkerStyle)
-                         Assert.True(series.IsValueShownAsLabel)
-                         Assert.False(area.AxisX.MajorGrid.Enabled)
-                         Assert.True(area.AxisY.MajorGrid.Enabled)
+                Connect(form)
+                device.Send(Enumerable.Range(1, 30).Select(Function(i) CByte(i)).ToArray())
+                Pump(Function() Plotted(form).Length = 30)
+                form.xPointsBox.SelectedItem = "20"
+                form.linewidthBox.SelectedItem = "5"
+                form.splineCheck.Checked = True
+                form.datapointCheck.Checked = True
+                form.xgridCheck.Checked = False
+                Pump()
+                Dim series As Series = form.Chart1.Series("DataSeries")
+                Dim area As ChartArea = form.Chart1.ChartAreas(0)
+                Assert.Equal(Enumerable.Range(11, 20).Select(Function(i) CDbl(i)), Plotted(form))
+                Assert.Equal(20.0, area.AxisX.Maximum)
+                Assert.Equal(5, series.BorderWidth)
+                Assert.Equal(SeriesChartType.Spline, series.ChartType)
+                Assert.Equal(MarkerStyle.Diamond, series.MarkerStyle)
+                Assert.True(series.IsValueShownAsLabel)
+                Assert.False(area.AxisX.MajorGrid.Enabled)
+                Assert.True(area.AxisY.MajorGrid.Enabled)
 
-                         form.xPointsBox.SelectedItem = "100"
-                         Pump()
-                         Assert.True(form.splineCheck.Checked AndAlso form.splineCheck.Enabled)
-                         Assert.False(form.datapointCheck.Checked OrElse form.datapointCheck.Enabled)
-                         Assert.Equal(MarkerStyle.None, series.MarkerStyle)
-                         Assert.False(series.IsValueShownAsLabel)
+                form.xPointsBox.SelectedItem = "100"
+                Pump()
+                Assert.True(form.splineCheck.Checked AndAlso form.splineCheck.Enabled)
+                Assert.False(form.datapointCheck.Checked OrElse form.datapointCheck.Enabled)
+                Assert.Equal(MarkerStyle.None, series.MarkerStyle)
+                Assert.False(series.IsValueShownAsLabel)
 
-                         form.xPointsBox.SelectedItem = "500"
-                         Pump()
-                         Assert.False(form.splineCheck.Checked OrElse form.splineCheck.Enabled)
-                         Assert.Equal(SeriesChartType.Line, series.ChartType)
-                     End Sub)
+                form.xPointsBox.SelectedItem = "500"
+                Pump()
+                Assert.False(form.splineCheck.Checked OrElse form.splineCheck.Enabled)
+                Assert.Equal(SeriesChartType.Line, series.ChartType)
+            End Sub)
         End Using
     End Sub
 
@@ -131,24 +131,24 @@ Public Class Form3Tests
     Sub StopFreezesAndDropsBytesRunClearsAndPlotsAgain()
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         Connect(form)
-                         device.Send(1, 2)
-                         Pump(Function() Plotted(form).Length = 2)
-                         form.btnRunStop.PerformClick()
-                         Assert.Equal("RUN", form.btnRunStop.Text)
-                         Assert.True(form.btnchartSave.Enabled)
-                         device.Send(3, 4)
-                         Pump()
-                         Assert.Equal({1.0, 2.0}, Plotted(form))
+                Connect(form)
+                device.Send(1, 2)
+                Pump(Function() Plotted(form).Length = 2)
+                form.btnRunStop.PerformClick()
+                Assert.Equal("RUN", form.btnRunStop.Text)
+                Assert.True(form.btnchartSave.Enabled)
+                device.Send(3, 4)
+                Pump()
+                Assert.Equal({1.0, 2.0}, Plotted(form))
 
-                         form.btnRunStop.PerformClick()
-                         Assert.Equal("STOP", form.btnRunStop.Text)
-                         Assert.False(form.btnchartSave.Enabled)
-                         Pump(Function() Plotted(form).Length = 0)
-                         device.Send(5)
-                         Pump(Function() Plotted(form).Length > 0)
-                         Assert.Equal({5.0}, Plotted(form))
-                     End Sub)
+                form.btnRunStop.PerformClick()
+                Assert.Equal("STOP", form.btnRunStop.Text)
+                Assert.False(form.btnchartSave.Enabled)
+                Pump(Function() Plotted(form).Length = 0)
+                device.Send(5)
+                Pump(Function() Plotted(form).Length > 0)
+                Assert.Equal({5.0}, Plotted(form))
+            End Sub)
         End Using
     End Sub
 
@@ -157,28 +157,28 @@ Public Class Form3Tests
         Dim folder As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         Connect(form)
-                         device.Send(10, 200, 30)
-                         Pump(Function() Plotted(form).Length = 3)
-                         form.btnRunStop.PerformClick()
-                         Using answers As New Answerer("Cancel", "OK")
-                             form.btnchartSave.PerformClick()
-                             Pump(Function() answers.Messages.Count = 1)
-                             Assert.Equal({"Select Destination Folder..."}, answers.Messages)
-                         End Using
+                Connect(form)
+                device.Send(10, 200, 30)
+                Pump(Function() Plotted(form).Length = 3)
+                form.btnRunStop.PerformClick()
+                Using answers As New Answerer("Cancel", "OK")
+                    form.btnchartSave.PerformClick()
+                    Pump(Function() answers.Messages.Count = 1)
+                    Assert.Equal({"Select Destination Folder..."}, answers.Messages)
+                End Using
 
-                         Dim before As String() = Directory.GetFiles(folder, "chart_data_*.csv")
-                         Using answers As New Answerer("Personal", "OK")
-                             form.btnchartSave.PerformClick()
-                             Pump(Function() answers.Messages.Count = 1)
-                             Assert.Equal({"Chart data saved to CSV file successfully."}, answers.Messages)
-                         End Using
-                         Dim saved As String = Directory.GetFiles(folder, "chart_data_*.csv").Except(before).Single()
-                         Dim lines As String() = File.ReadAllLines(saved)
-                         File.Delete(saved)
-                         Assert.Matches("/chart_data_\d{8}_\d{6}\.csv$", saved)
-                         Assert.Equal({"Y-Data", "10", "200", "30"}, lines)
-                     End Sub)
+                Dim before As String() = Directory.GetFiles(folder, "chart_data_*.csv")
+                Using answers As New Answerer("Personal", "OK")
+                    form.btnchartSave.PerformClick()
+                    Pump(Function() answers.Messages.Count = 1)
+                    Assert.Equal({"Chart data saved to CSV file successfully."}, answers.Messages)
+                End Using
+                Dim saved As String = Directory.GetFiles(folder, "chart_data_*.csv").Except(before).Single()
+                Dim lines As String() = File.ReadAllLines(saved)
+                File.Delete(saved)
+                Assert.Matches("/chart_data_\d{8}_\d{6}\.csv$", saved)
+                Assert.Equal({"Y-Data", "10", "200", "30"}, lines)
+            End Sub)
         End Using
     End Sub
 
@@ -186,18 +186,18 @@ Public Class Form3Tests
     Sub DisconnectClosesThePortAndConnectWorksAgain()
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         Connect(form)
-                         form.plotconBtn.PerformClick()
-                         Assert.False(form.SerialPort1.IsOpen)
-                         Assert.Equal("Connect", form.plotconBtn.Text)
-                         Assert.Equal("RUN", form.btnRunStop.Text)
-                         Assert.False(form.btnRunStop.Enabled OrElse form.btnchartSave.Enabled)
+                Connect(form)
+                form.plotconBtn.PerformClick()
+                Assert.False(form.SerialPort1.IsOpen)
+                Assert.Equal("Connect", form.plotconBtn.Text)
+                Assert.Equal("RUN", form.btnRunStop.Text)
+                Assert.False(form.btnRunStop.Enabled OrElse form.btnchartSave.Enabled)
 
-                         Connect(form)
-                         device.Send(7)
-                         Pump(Function() Plotted(form).Length > 0)
-                         Assert.Equal({7.0}, Plotted(form))
-                     End Sub)
+                Connect(form)
+                device.Send(7)
+                Pump(Function() Plotted(form).Length > 0)
+                Assert.Equal({7.0}, Plotted(form))
+            End Sub)
         End Using
     End Sub
 
@@ -205,22 +205,22 @@ Public Class Form3Tests
     Sub ClosingAsksNoKeepsCollectingYesClosesThePort()
         Using device As New Device(TestPort)
             WithForm(Sub(form)
-                         Connect(form)
-                         Using answers As New Answerer("No")
-                             form.Close()
-                             Assert.Equal({"Close Plotter Window?"}, answers.Messages)
-                         End Using
-                         Assert.True(form.Visible AndAlso form.SerialPort1.IsOpen)
-                         device.Send(9)
-                         Pump(Function() Plotted(form).Length > 0)
-                         Assert.Equal({9.0}, Plotted(form))
+                Connect(form)
+                Using answers As New Answerer("No")
+                    form.Close()
+                    Assert.Equal({"Close Plotter Window?"}, answers.Messages)
+                End Using
+                Assert.True(form.Visible AndAlso form.SerialPort1.IsOpen)
+                device.Send(9)
+                Pump(Function() Plotted(form).Length > 0)
+                Assert.Equal({9.0}, Plotted(form))
 
-                         Using New Answerer("Yes")
-                             form.Close()
-                         End Using
-                         Assert.True(form.IsDisposed)
-                         Assert.False(form.SerialPort1.IsOpen)
-                     End Sub)
+                Using New Answerer("Yes")
+                    form.Close()
+                End Using
+                Assert.True(form.IsDisposed)
+                Assert.False(form.SerialPort1.IsOpen)
+            End Sub)
         End Using
     End Sub
 
