@@ -59,7 +59,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Using back As New SolidBrush(area.BackColor)
                 g.FillRectangle(back, plot)
             End Using
-            ' Ten major grid lines each way, then the axes.
+            ' Major grid lines at each tenth of the area, then the axes.
             Using xGrid As New Pen(area.AxisX.MajorGrid.LineColor), yGrid As New Pen(area.AxisY.MajorGrid.LineColor),
                   xAxis As New Pen(Color.Black, area.AxisX.LineWidth), yAxis As New Pen(Color.Black, area.AxisY.LineWidth)
                 For i As Integer = 0 To 10
