@@ -101,6 +101,7 @@ Public Class Form3
         Try
             bytesRead = SerialPort1.Read(serialreadBuffer, 0, bufferSize)
         Catch ex As Exception
+            bytesRead = 0
             MsgBox("Error 05")
         End Try
         If Not (freezeBuffer) Then
