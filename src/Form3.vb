@@ -240,7 +240,7 @@ Public Class Form3
         Chart1.ResetAutoValues()
     End Sub
 
-    Private Sub SaveChartDataToCSV(points As DataPointCollection, filePath As String)
+    Private Sub SaveChartDataToCSV(points As DataPointCollection, fileName As String)
         ' Choose File To Save ...
         Dim fileBrowser As New FolderBrowserDialog()
         ' Show the folder browser dialog
@@ -254,7 +254,7 @@ Public Class Form3
 
         If folderSelected = True Then
             Try
-                Using writer As New System.IO.StreamWriter(selectedFolderPath & "\" & filePath)
+                Using writer As New System.IO.StreamWriter(selectedFolderPath & "\" & fileName)
                     ' Write the header of the Y values
                     writer.WriteLine("Y-Data")
 
