@@ -242,12 +242,12 @@ Public Class Form3
 
     Private Sub SaveChartDataToCSV(points As DataPointCollection, fileName As String)
         ' Choose File To Save ...
-        Dim fileBrowser As New FolderBrowserDialog()
+        Dim folderBrowser As New FolderBrowserDialog()
         ' Show the folder browser dialog
         If folderSelected = False Then
-            If fileBrowser.ShowDialog() = DialogResult.OK Then
+            If folderBrowser.ShowDialog() = DialogResult.OK Then
                 ' Get the selected folder path
-                selectedFolderPath = fileBrowser.SelectedPath
+                selectedFolderPath = folderBrowser.SelectedPath
                 folderSelected = True
             End If
         End If
